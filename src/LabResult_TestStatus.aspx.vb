@@ -301,7 +301,7 @@ Partial Class LabResult_TestStatus
                     txtToDate.Focus()
                 End If
             Else
-                If (txtBillNo.Value = "" And txtPtNo.Value = "" And txtCustomer.Value = "" And txtAdd2.Value = "" And txtDoctor.Value = "" And txtInsurance.Value = "" And txtMobile.Value = "" And txtpolicyNo.Value = "" And txtPtName.Value = "" And txtSampleNo.Value = "" And txtTestName.Value = "") Then
+                If (txtBillNo.Value = "" And txtPtNo.Value = "" And txtCustomer.Value = "" And txtAdd2.Value = "" And txtDoctor.Value = "" And txtInsurance.Value = "" And txtMobile.Value = "" And txtpolicyNo.Value = "" And txtPtName.Value = "" And txtSampleNo.Value = "" And txtTestName.Value = "" And txtserviceno.Value = "") Then
                     _genFn.RunScript(Me, "ShowError('Warning','Please enter any search value');", True)
                     Exit Sub
                 End If
