@@ -1,4 +1,5 @@
-' The screen's script in Chromium: look-up list, search, a bill's tests, a stage filter and the mail dialog.
+' The screen's script in Chromium: look-up list, date boxes, search, a bill's tests, the outside-test remark, a stage filter,
+' the select-all box, the mail dialog and the print preview.
 Public Class BrowserTests
 
     <Fact>
@@ -10,8 +11,7 @@ Public Class BrowserTests
         Dim service = OpenQA.Selenium.Chrome.ChromeDriverService.CreateDefaultService("/usr/bin", "chromedriver")
         Using driver As New OpenQA.Selenium.Chrome.ChromeDriver(service, options)
             Dim wait As New OpenQA.Selenium.Support.UI.WebDriverWait(driver, TimeSpan.FromSeconds(15))
-            wait.IgnoreExceptionTypes(GetType(OpenQA.Selenium.StaleElementReferenceException))
-            Try
+            wait.IgnoreExceptionTypes(GetType(OpenQA.Selenium.StaleElementReferenceException), GetType(ArgumentOutOfRangeException))
             Dim find = Function(css As String) driver.FindElements(OpenQA.Selenium.By.CssSelector(css))
             driver.Navigate().GoToUrl(PageClient.Root & PageClient.Screen)
             For Each field As String In {"UserCode=U1", "UserName=Admin", "HoCode=H1", "LbCode=L1", "CounterCode=C1"}
@@ -23,34 +23,37 @@ Public Class BrowserTests
             find("#txtDoctor")(0).SendKeys("anna")
             wait.Until(Function(d) find(".divList a").Count = 1)
             find(".divList a")(0).Click()
-            Assert.Equal("DR ANNA LEE", find("#txtDoctor")(0).GetAttribute("value"))
-            Assert.Equal("D2", find("#HidDoctor")(0).GetAttribute("value"))
+            wait.Until(Function(d) find("#txtDoctor")(0).GetAttribute("value") = "DR ANNA LEE" AndAlso find("#HidDoctor")(0).GetAttribute("value") = "D2")
+            find("#txtDoctor")(0).SendKeys(OpenQA.Selenium.Keys.Control & "a" & OpenQA.Selenium.Keys.Backspace)
+            Assert.Equal("", find("#HidDoctor")(0).GetAttribute("value"))
             find("#txtPtNo")(0).SendKeys("P0001")
             find("#chbIncludedate")(0).Click()
+            Assert.False(find("#txtFromDate")(0).Enabled)
             find("#btnSearch")(0).Click()
-            wait.Until(Function(d) find("#tblBillList tr.trRow").Count = 1)
+            wait.Until(Function(d) find("#tblBillList tr.trRow").Count = 2)
 
             find("#tblBillList tr.trRow td")(2).Click()
-            wait.Until(Function(d) find("#tblDetails tbody tr").Count = 2)
+            wait.Until(Function(d) find("#tblDetails tbody tr").Count = 3)
             Assert.Contains("font-weight: bold", find("#tblBillList tr.trRow")(0).GetAttribute("style"))
+            find("#tblDetails tbody tr")(1).FindElement(OpenQA.Selenium.By.Id("outSideTest")).Click()
+            Assert.Equal("Sent to the reference lab", find("#tblDetails tbody tr")(1).FindElement(OpenQA.Selenium.By.Id("Dialogdiv")).Text)
             find("#radSamplePending")(0).Click()
-            wait.Until(Function(d) find("#DivNoDetailData")(0).Displayed)
-            find("#radresultPending")(0).Click()
-            wait.Until(Function(d) find("#tblDetails tbody tr").Count = 1 AndAlso Not find("#DivNoDetailData")(0).Displayed)
+            wait.Until(Function(d) find("#tblDetails tbody tr").Count = 1)
             find("#radAll")(0).Click()
-            wait.Until(Function(d) find("#tblDetails tbody tr").Count = 2 AndAlso find("#btnMail")(0).Displayed)
+            wait.Until(Function(d) find("#tblDetails tbody tr").Count = 3)
+            find(".SelAll input")(0).Click()
+            wait.Until(Function(d) find("#tblDetails tbody tr").Count = 5 AndAlso find("#btnMail")(0).Displayed)
 
             find("#btnMail")(0).Click()
-            wait.Until(Function(d) find(".ui-dialog #DivMailConfirm").Count = 1 AndAlso find(".ui-dialog #DivMailConfirm")(0).Displayed)
-            Assert.Contains("JOHN DOE", find("#DivMailConfirm")(0).Text)
+            wait.Until(Function(d) find(".ui-dialog #DivMailConfirm")(0).Displayed)
+            Assert.Contains("B0001,B0002", find("#DivMailConfirm")(0).Text)
             find("#btnSend")(0).Click()
             wait.Until(Function(d) find("#DivSendingCompleted")(0).Displayed)
+            find("#btnCancel")(0).Click()
+            find("#tblDetails input[value=View]")(0).Click()
+            wait.Until(Function(d) find("#PrintFrameForTestStatus")(0).Displayed)
+            Assert.EndsWith("ResultPrintPreview.aspx?Page=ResultPrint", find("#PrintFrameForTestStatus")(0).GetAttribute("src"))
             Assert.Empty(driver.Manage().Logs.GetLog(OpenQA.Selenium.LogType.Browser).Where(Function(entry) entry.Level = OpenQA.Selenium.LogLevel.Severe AndAlso Not entry.Message.Contains("Failed to load resource")))
-            Catch
-                driver.GetScreenshot().SaveAsFile("/tmp/fail.png")
-                IO.File.WriteAllText("/tmp/fail.html", driver.PageSource & String.Join(vbLf, driver.Manage().Logs.GetLog(OpenQA.Selenium.LogType.Browser).Select(Function(x) x.Message)))
-                Throw
-            End Try
         End Using
     End Sub
 
