@@ -67,6 +67,13 @@ Public Class SearchTests
     End Sub
 
     <Fact>
+    Public Sub ADateInAnotherFormatIsRefused()
+        Dim page As PageClient = PageClient.SignedIn().Open().Post("btnSearch", "txtFromDate", "2026-12-01", "txtToDate", "15/12/2026")
+        Assert.Contains("ShowError('Error','Error on load repeater');", page.Scripts)
+        Assert.Empty(page.Bills)
+    End Sub
+
+    <Fact>
     Public Sub EmptySearchWithoutDatesAsksForAValue()
         Dim page As PageClient = PageClient.SignedIn().Open().Search()
         Assert.Contains("ShowError('Warning','Please enter any search value');", page.Scripts)

@@ -44,12 +44,6 @@ Namespace Cylaza.Sysatro.CAS.Domain
         ''' <summary>The tests of the bills, one row each. bmcSlnos comes quoted for an IN list (1','2); each value is bound.</summary>
         Public Function GetTestStatusResultDetails(ByVal hoCode As String, ByVal bmcSlnos As String, ByVal lbCode As String, ByVal labOutlet As String) As DataTable
             Dim slnos() As String = bmcSlnos.Split(New String() {"','"}, StringSplitOptions.None)
-            Dim names As New List(Of String)
-            For i As Integer = 1 To slnos.Length
-                names.Add("@p" & i)
-            Next
-            Dim values As New List(Of Object) From {hoCode}
-            values.AddRange(slnos)
             Return GetDataTable("SELECT t.TSC_TESTOUTSIDEREMARKS, NVL(t.BDN_REFUND, 0) AS BDN_REFUND, NVL(b.BMN_NETAMT, 0) AS BMN_NETAMT, l.LBC_NAME AS labOutleName," &
                 " NVL(t.TSC_TESTOUTSIDE, 'N') AS TSC_TESTOUTSIDE, t.TSC_CANCELREASON AS cancelreason, c.PDC_DESC, NVL(t.TSC_SAMPLECOLLECTED, 'N') AS TSC_samplecollected," &
                 " t.SMC_SLNO, t.SMC_DATE, NVL(t.TSC_SMPACCEPTED, 'N') AS TSC_SMPACCEPTED, t.TSD_SMPACCEPTEDDT, u.USC_NAME AS accepteduser, NVL(t.TSC_ENTERED, 'N') AS TSC_ENTERED," &
@@ -57,7 +51,8 @@ Namespace Cylaza.Sysatro.CAS.Domain
                 " t.PD_CODE AS pd_code, t.TSC_SUB AS tsc_sub, c.PDC_TESTREPTYPE, g.PGC_DESC, t.TSC_PDCODESUB" &
                 " FROM testresult t JOIN billmast b ON b.bmc_slno = t.bmc_slno LEFT JOIN labtests c ON c.PD_CODE = t.TSC_PDCODESUB LEFT JOIN labtestgroups g ON g.PG_CODE = c.PG_CODE" &
                 " LEFT JOIN laboutlet l ON l.LB_CODE = t.LABOUTLET LEFT JOIN users u ON u.US_CODE = t.TSC_SMPACCEPTEDUSER" &
-                " WHERE b.HO_CODE = @p0 AND t.bmc_slno IN (" & String.Join(", ", names) & ") ORDER BY t.bmc_slno, t.BMC_CNT", values.ToArray)
+                " WHERE b.HO_CODE = @p0 AND t.bmc_slno IN (" & String.Join(", ", Enumerable.Range(1, slnos.Length).Select(Function(i) "@p" & i)) & ")" &
+                " ORDER BY t.bmc_slno, t.BMC_CNT", {CObj(hoCode)}.Concat(slnos).ToArray)
         End Function
 
     End Class
