@@ -1,4 +1,4 @@
-' The screen's script in Chromium: look-up list, date boxes, search, a bill's tests, the outside-test remark, a stage filter,
+' The screen's script in Chromium: look-up list, date boxes, search, Enter in a search box, a bill's tests, the outside-test remark, a stage filter,
 ' the select-all box, the mail dialog and the print preview.
 Public Class BrowserTests
 
@@ -20,17 +20,25 @@ Public Class BrowserTests
             find("input[type=submit]")(0).Click()
             wait.Until(Function(d) find("#txtPtNo").Count = 1)
 
-            find("#txtDoctor")(0).SendKeys("anna")
-            wait.Until(Function(d) find(".divList a").Count = 1)
+            ' Answers for shorter texts are held back to come last, as they may over a network: the list keeps to the box's text.
+            driver.ExecuteScript("window.send = $.ajax; window.held = 0; $.ajax = function (o) { var late = $.Deferred(); held++; send(o).done(function (r) { setTimeout(function () { late.resolve(r); held--; }, 1000 - 100 * JSON.parse(o.data).paramData.sFilter.length); }); return late; };")
+            find("#txtDoctor")(0).SendKeys("dr anna")
+            wait.Until(Function(d) CLng(driver.ExecuteScript("return held;")) = 0)
+            driver.ExecuteScript("$.ajax = send;")
+            Assert.Equal(1, find(".divList a").Count)
             find(".divList a")(0).Click()
             wait.Until(Function(d) find("#txtDoctor")(0).GetAttribute("value") = "DR ANNA LEE" AndAlso find("#HidDoctor")(0).GetAttribute("value") = "D2")
             find("#txtDoctor")(0).SendKeys(OpenQA.Selenium.Keys.Control & "a" & OpenQA.Selenium.Keys.Backspace)
             Assert.Equal("", find("#HidDoctor")(0).GetAttribute("value"))
-            find("#txtPtNo")(0).SendKeys("P0001")
+            find("#txtPtNo")(0).SendKeys("P0003")
             find("#chbIncludedate")(0).Click()
             Assert.False(find("#txtFromDate")(0).Enabled)
             find("#btnSearch")(0).Click()
-            wait.Until(Function(d) find("#tblBillList tr.trRow").Count = 2)
+            wait.Until(Function(d) find("#tblBillList tr.trRow").Count = 1)
+            ' Enter runs the refresh for the typed patient, not the listed bill's hidden button.
+            find("#txtPtNo")(0).Clear()
+            find("#txtPtNo")(0).SendKeys("p0001" & OpenQA.Selenium.Keys.Enter)
+            wait.Until(Function(d) find("#tblBillList tr.trRow").Count = 2 AndAlso find("#txtPtNo")(0).GetAttribute("value") = "P0001")
 
             find("#tblBillList tr.trRow td")(2).Click()
             wait.Until(Function(d) find("#tblDetails tbody tr").Count = 3)
