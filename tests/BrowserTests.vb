@@ -61,7 +61,7 @@ Public Class BrowserTests
             find("#tblDetails input[value=View]")(0).Click()
             wait.Until(Function(d) find("#PrintFrameForTestStatus")(0).Displayed)
             Assert.EndsWith("ResultPrintPreview.aspx?Page=ResultPrint", find("#PrintFrameForTestStatus")(0).GetAttribute("src"))
-            Assert.Empty(driver.Manage().Logs.GetLog(OpenQA.Selenium.LogType.Browser).Where(Function(entry) entry.Level = OpenQA.Selenium.LogLevel.Severe AndAlso Not entry.Message.Contains("Failed to load resource")))
+            Assert.Empty(driver.Manage().Logs.GetLog(OpenQA.Selenium.LogType.Browser).Where(Function(entry) entry.Level = OpenQA.Selenium.LogLevel.Severe AndAlso Not entry.Message.Contains("/favicon.ico")))
         End Using
     End Sub
 
