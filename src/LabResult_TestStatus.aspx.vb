@@ -24,6 +24,8 @@ Partial Class LabResult_TestStatus
 
             Try
 
+                _genFn.CheckSession()
+
                 If IsNothing(Request("CallFrom")) = False Then
 
                     If Request("CallFrom") = "PB" Then
@@ -36,14 +38,18 @@ Partial Class LabResult_TestStatus
                         Dim strDtToRequest As String = Request("DateTo")
                         strPtno = Request("Pt_No")
 
-                        Session("LbCode") = Request("labcode")
+                        If IsNothing(Session("LbCode")) = True Then
+                            Session("LbCode") = Request("labcode")
+                        End If
 
-                        If IsNothing(Request("HoCode")) = True Then
-                            Dim objspec As New IndentBLL
-                            Dim objCohnsettingNodto As IndentHospitalSettingsDto = objspec.GetHospitalSettings
-                            Session("HoCode") = objCohnsettingNodto.HospitalCode.Trim
-                        Else
-                            Session("HoCode") = Request("HoCode")
+                        If IsNothing(Session("HoCode")) = True Then
+                            If IsNothing(Request("HoCode")) = True Then
+                                Dim objspec As New IndentBLL
+                                Dim objCohnsettingNodto As IndentHospitalSettingsDto = objspec.GetHospitalSettings
+                                Session("HoCode") = objCohnsettingNodto.HospitalCode.Trim
+                            Else
+                                Session("HoCode") = Request("HoCode")
+                            End If
                         End If
 
 
@@ -75,8 +81,6 @@ Partial Class LabResult_TestStatus
                     End If
 
                 Else
-
-                    _genFn.CheckSession()
 
                     Dim bll1 As New LabResultBLL
 

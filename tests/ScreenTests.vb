@@ -31,9 +31,9 @@ Public Class ScreenTests
     <Theory>
     <InlineData("", "B0001 B0002")>
     <InlineData("&HoCode=H1", "B0001 B0002")>
-    <InlineData("&HoCode=H2", "")>
+    <InlineData("&HoCode=H2", "B0001 B0002")>
     Public Sub FromBillingFillsThePatientAndSearchesAtOnce(ByVal hoCode As String, ByVal bills As String)
-        Dim page As PageClient = New PageClient().Open(PageClient.Screen & "?CallFrom=PB&DateFrom=01/12/2026&DateTo=15/12/2026&Pt_No=P0001&labcode=L1" & hoCode)
+        Dim page As PageClient = PageClient.SignedIn().Open(PageClient.Screen & "?CallFrom=PB&DateFrom=01/12/2026&DateTo=15/12/2026&Pt_No=P0001&labcode=L1" & hoCode)
 
         Assert.Equal("01/12/2026", page.Value("txtFromDate"))
         Assert.Equal("15/12/2026", page.Value("txtToDate"))
@@ -41,6 +41,16 @@ Public Class ScreenTests
         Assert.DoesNotContain("id=""DivRightCloseButton11""", page.Html)
         Assert.Equal(bills, String.Join(" ", page.Bills))
         Assert.DoesNotContain("Something wrong", page.Scripts)
+    End Sub
+
+    <Theory>
+    <InlineData("?CallFrom=PB&DateFrom=01/12/2026&DateTo=15/12/2026&Pt_No=P0001&labcode=L1&HoCode=H1")>
+    <InlineData("?CallFrom=RE&pt_no=P0001&testname=GLUCOSE&testcode=T01")>
+    Public Sub BillingAndResultEntryAlsoAskForSignInAndListNothing(ByVal query As String)
+        Dim response As HttpResponseMessage = New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False}).GetAsync(PageClient.Root & PageClient.Screen & query).Result
+        Assert.Equal(Net.HttpStatusCode.Redirect, response.StatusCode)
+        Assert.StartsWith("/Login.aspx?ReturnUrl=", response.Headers.Location.OriginalString)
+        Assert.DoesNotContain("data-bmno", response.Content.ReadAsStringAsync().Result)
     End Sub
 
     <Fact>
