@@ -98,7 +98,7 @@ Public Class DetailsTests
         Dim page As PageClient = JohnsBills().Post("btnMailSend")
         Assert.Contains("OpenMailDialog();", page.Scripts)
         Dim dialog As String = Regex.Replace(Regex.Match(page.Html, "<div id=""DivMailConfirm"".*?</table>", RegexOptions.Singleline).Value, "<[^>]+>", "|")
-        For Each text As String In {"Patient Name:|||JOHN DOE", "Patient ID:|||P0001", "Email:|||john@example.com", "Bill#:|||B0001,B0002"}
+        For Each text As String In {"Patient Name:|||JOHN DOE &lt;JR&gt;", "Patient ID:|||P0001", "Email:|||john@example.com", "Bill#:|||B0001,B0002"}
             Assert.Contains(text, dialog)
         Next
         Dim mail As String = page.Open("LabResult/ResultPrintPreview.aspx?Page=ResultMail&MailTo=john@example.com").Html

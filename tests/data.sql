@@ -13,7 +13,7 @@ INSERT INTO insurances VALUES ('I1', 'SAFE INSURANCE'), ('I2', 'CARE MUTUAL');
 INSERT INTO doctors VALUES ('D1', 'DR JOHN SMITH'), ('D2', 'DR ANNA LEE');
 INSERT INTO labtestgroups VALUES ('G1', 'BIOCHEMISTRY'), ('G2', 'HAEMATOLOGY');
 INSERT INTO labtests VALUES ('T01', 'GLUCOSE FASTING', 'N', 'G1'), ('T02', 'HAEMOGLOBIN', 'N', 'G2'), ('T03', 'CBC', 'T', 'G2'), ('T09', 'LIPID', 'N', 'G1');
-INSERT INTO PATIENT VALUES ('P0001', 'JOHN DOE', 'M', '1980-06-01', '5550001', 'john@example.com', 'SRV100'),
+INSERT INTO PATIENT VALUES ('P0001', 'JOHN DOE <JR>', 'M', '1980-06-01', '5550001', 'john@example.com', 'SRV100'),
   ('P0002', 'MARY MAJOR', 'F', '1990-01-01', '5550002', NULL, 'SRV200'),
   ('P0003', 'BAD MAIL', 'M', '1970-01-01', '5550003', 'not-an-email', NULL),
   ('P0004', 'NO TESTS', 'F', '2000-01-01', NULL, 'nt@example.com', NULL);
