@@ -195,7 +195,7 @@ Partial Class LabResult_TestStatus
                     sb.AppendLine("<Ul>")
                 End If
                 For Each row As DataRow In dt.Rows
-                    sb.AppendLine("<li><a href=" & """" & "javascript:InsertCompany('" & row("CUC_NAME").ToString & "','" & row("CU_CODE") & "');" & """" & ">" & Regex.Replace(row("CUC_NAME").ToString, paramData("sFilter").Replace(".", "\."), "<span style='color:red'>" & paramData("sFilter").ToString & "</span>", System.Text.RegularExpressions.RegexOptions.IgnoreCase) & "</a></li>")
+                    sb.AppendLine("<li><a href=" & """" & "javascript:InsertCompany('" & HttpUtility.HtmlAttributeEncode(HttpUtility.JavaScriptStringEncode(row("CUC_NAME").ToString)) & "','" & row("CU_CODE") & "');" & """" & ">" & Regex.Replace(HttpUtility.HtmlEncode(row("CUC_NAME").ToString), Regex.Escape(HttpUtility.HtmlEncode(paramData("sFilter"))), "<span style='color:red'>" & HttpUtility.HtmlEncode(paramData("sFilter")).Replace("$", "$$") & "</span>", System.Text.RegularExpressions.RegexOptions.IgnoreCase) & "</a></li>")
                 Next
                 If dt.Rows.Count > 0 Then
                     sb.AppendLine("</Ul>")
@@ -208,7 +208,7 @@ Partial Class LabResult_TestStatus
                     sb.AppendLine("<Ul>")
                 End If
                 For Each row As DataRow In dt.Rows
-                    sb.AppendLine("<li><a href=" & """" & "javascript:InsertInsurance('" & row("InsuranceName").ToString & "','" & row("InsuranceCode") & "');" & """" & ">" & Regex.Replace(row("InsuranceName").ToString, paramData("sFilter").Replace(".", "\."), "<span style='color:red'>" & paramData("sFilter").ToString & "</span>", System.Text.RegularExpressions.RegexOptions.IgnoreCase) & "</a></li>")
+                    sb.AppendLine("<li><a href=" & """" & "javascript:InsertInsurance('" & HttpUtility.HtmlAttributeEncode(HttpUtility.JavaScriptStringEncode(row("InsuranceName").ToString)) & "','" & row("InsuranceCode") & "');" & """" & ">" & Regex.Replace(HttpUtility.HtmlEncode(row("InsuranceName").ToString), Regex.Escape(HttpUtility.HtmlEncode(paramData("sFilter"))), "<span style='color:red'>" & HttpUtility.HtmlEncode(paramData("sFilter")).Replace("$", "$$") & "</span>", System.Text.RegularExpressions.RegexOptions.IgnoreCase) & "</a></li>")
                 Next
                 If dt.Rows.Count > 0 Then
                     sb.AppendLine("</Ul>")
@@ -229,7 +229,7 @@ Partial Class LabResult_TestStatus
 
                 For Each row As DataRow In dt.Rows
 
-                    sb.AppendLine("<li><a href=" & """" & "javascript:InsertDoctor('" & row("DocName").ToString & "','" & row("DoCode") & "');" & """" & ">" & Regex.Replace(row("DocName").ToString, paramData("sFilter").Replace(".", "\."), "<span style='color:red'>" & paramData("sFilter").ToString & "</span>", System.Text.RegularExpressions.RegexOptions.IgnoreCase) & "</a></li>")
+                    sb.AppendLine("<li><a href=" & """" & "javascript:InsertDoctor('" & HttpUtility.HtmlAttributeEncode(HttpUtility.JavaScriptStringEncode(row("DocName").ToString)) & "','" & row("DoCode") & "');" & """" & ">" & Regex.Replace(HttpUtility.HtmlEncode(row("DocName").ToString), Regex.Escape(HttpUtility.HtmlEncode(paramData("sFilter"))), "<span style='color:red'>" & HttpUtility.HtmlEncode(paramData("sFilter")).Replace("$", "$$") & "</span>", System.Text.RegularExpressions.RegexOptions.IgnoreCase) & "</a></li>")
                 Next
                 If dt.Rows.Count > 0 Then
                     sb.AppendLine("</Ul>")
@@ -246,7 +246,7 @@ Partial Class LabResult_TestStatus
 
                 For Each row As DataRow In dt.Rows
 
-                    sb.AppendLine("<li><a href=" & """" & "javascript:InsertTestName('" & row("PDC_DESC").ToString & "','" & row("pd_code") & "');" & """" & ">" & Regex.Replace(row("PDC_DESC").ToString, paramData("sFilter").Replace(".", "\."), "<span style='color:red'>" & paramData("sFilter").ToString & "</span>", System.Text.RegularExpressions.RegexOptions.IgnoreCase) & "</a></li>")
+                    sb.AppendLine("<li><a href=" & """" & "javascript:InsertTestName('" & HttpUtility.HtmlAttributeEncode(HttpUtility.JavaScriptStringEncode(row("PDC_DESC").ToString)) & "','" & row("pd_code") & "');" & """" & ">" & Regex.Replace(HttpUtility.HtmlEncode(row("PDC_DESC").ToString), Regex.Escape(HttpUtility.HtmlEncode(paramData("sFilter"))), "<span style='color:red'>" & HttpUtility.HtmlEncode(paramData("sFilter")).Replace("$", "$$") & "</span>", System.Text.RegularExpressions.RegexOptions.IgnoreCase) & "</a></li>")
                 Next
                 If dt.Rows.Count > 0 Then
                     sb.AppendLine("</Ul>")

@@ -103,6 +103,7 @@ Public Class SearchTests
     <InlineData("Insurence", "care", "InsertInsurance('CARE MUTUAL','I2');", "<span style='color:red'>care</span> MUTUAL")>
     <InlineData("Doctor", "anna", "InsertDoctor('DR ANNA LEE','D2');", "DR <span style='color:red'>anna</span> LEE")>
     <InlineData("TestName", "gluc", "InsertTestName('GLUCOSE FASTING','T01');", "<span style='color:red'>gluc</span>OSE FASTING")>
+    <InlineData("Company", "(nor", "InsertCompany('ST. MARY\u0027S (NORTH)','C3');", "ST. MARY&#39;S <span style='color:red'>(nor</span>TH)")>
     <InlineData("TestName", "zzz", "<a><span style='color:red'>No Data Found</span></a>", "No Data Found")>
     Public Sub LookUpListsTheMatchingNamesWithTheTypedPartMarked(ByVal type As String, ByVal typed As String, ByVal entry As String, ByVal marked As String)
         Dim page As PageClient = PageClient.SignedIn().Open()

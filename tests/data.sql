@@ -8,7 +8,7 @@ INSERT INTO multihospital VALUES ('H1', 'Main Hospital', 'MAIN', 'L1'), ('H2', '
 INSERT INTO labsettings VALUES ('H1', 7, 'Y');
 INSERT INTO users VALUES ('U1', 'Admin'), ('U2', 'Tech Tom');
 INSERT INTO rights VALUES ('H1', 'U1', 'LR', 'ALLOW_TO_VIEW_HIDDEN_RESU');
-INSERT INTO companies VALUES ('C1', 'ACME CORP'), ('C2', 'GLOBEX');
+INSERT INTO companies VALUES ('C1', 'ACME CORP'), ('C2', 'GLOBEX'), ('C3', 'ST. MARY''S (NORTH)');
 INSERT INTO insurances VALUES ('I1', 'SAFE INSURANCE'), ('I2', 'CARE MUTUAL');
 INSERT INTO doctors VALUES ('D1', 'DR JOHN SMITH'), ('D2', 'DR ANNA LEE');
 INSERT INTO labtestgroups VALUES ('G1', 'BIOCHEMISTRY'), ('G2', 'HAEMATOLOGY');
