@@ -294,6 +294,7 @@ Partial Class LabResult_TestStatus
                 Else
                     _genFn.RunScript(Me, "ShowError('Warning','Please enter From date ');", True)
                     txtFromDate.Focus()
+                    Exit Sub
                 End If
 
                 If txtToDate.Value.Trim.Length > 0 Then
@@ -303,6 +304,7 @@ Partial Class LabResult_TestStatus
                 Else
                     _genFn.RunScript(Me, "ShowError('Warning','Please enter To date ');", True)
                     txtToDate.Focus()
+                    Exit Sub
                 End If
             Else
                 If (txtBillNo.Value = "" And txtPtNo.Value = "" And txtCustomer.Value = "" And txtAdd2.Value = "" And txtDoctor.Value = "" And txtInsurance.Value = "" And txtMobile.Value = "" And txtpolicyNo.Value = "" And txtPtName.Value = "" And txtSampleNo.Value = "" And txtTestName.Value = "" And txtserviceno.Value = "") Then
