@@ -22,7 +22,8 @@ if ! mariadb-admin --socket="$run/db.sock" ping >/dev/null 2>&1; then
   for _ in $(seq 60); do mariadb-admin --socket="$run/db.sock" ping >/dev/null 2>&1 && break; sleep 0.5; done
 fi
 mariadb --socket="$run/db.sock" -e "CREATE DATABASE IF NOT EXISTS lab;
-  CREATE USER IF NOT EXISTS 'labapp'@'127.0.0.1' IDENTIFIED BY 'labapp'; GRANT ALL ON lab.* TO 'labapp'@'127.0.0.1';"
+  CREATE USER IF NOT EXISTS 'labapp'@'127.0.0.1' IDENTIFIED BY 'labapp'; GRANT ALL ON lab.* TO 'labapp'@'127.0.0.1';
+  SET GLOBAL sql_mode = CONCAT(@@GLOBAL.sql_mode, ',NO_BACKSLASH_ESCAPES');"
 mariadb --socket="$run/db.sock" lab < "$root/src/App_Data/schema.sql"
 
 sleep 0.5
