@@ -152,8 +152,6 @@ Partial Class LabResult_TestStatus
 
             Dim bll_Menu As New Cylaza.Sysatro.CAS.Domain.MenuBLL
             Dim dt_Rights As New DataTable
-            Dim sb1 As New StringBuilder
-            Dim strScript As String = ""
 
             dt_Rights = bll_Menu.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "LR", "S", "")
             ViewState("Rights") = dt_Rights
@@ -181,8 +179,6 @@ Partial Class LabResult_TestStatus
 
         Dim dt As DataTable
         Dim bll As New PAssessmentBLL
-        Dim bll2 As New InvestigationBLL
-        Dim bllInsuranceBLL As New InsuranceBLL
         dt = New DataTable
         Dim sb As New StringBuilder
         sb.Append("")
