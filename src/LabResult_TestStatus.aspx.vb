@@ -343,7 +343,7 @@ Partial Class LabResult_TestStatus
                     strcon = strcon & "      AND in_code LIKE '%" & SqlText(HidInsurance.Value.Trim) & "%' "
                 End If
                 If chkpendingResult.Checked = True Then
-                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(" & "testresult" & ") WHERE NVL (TSC_ENTERED, 'N') = 'N'  "
+                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(testresult) WHERE NVL (TSC_ENTERED, 'N') = 'N'  "
                     If cmbClinic.Value <> "" Then
                         If cmbClinic.Value.Trim.ToUpper = Session("HoCode").ToString.ToUpper Then
                             strcon = strcon & "       AND    testresult.LABOUTLET= (select laboutlet from multihospital where mh_code='" & SqlText(cmbClinic.Value) & "') AND testresult.TSC_FRLABOUTLET       ='" & SqlText(Session("LbCode")) & "'   "
@@ -355,7 +355,7 @@ Partial Class LabResult_TestStatus
                     End If
                     strcon = strcon & "     ) "
                 Else
-                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(" & "testresult" & ") WHERE "
+                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(testresult) WHERE "
                     If cmbClinic.Value <> "" Then
                         If cmbClinic.Value.Trim.ToUpper = Session("HoCode").ToString.ToUpper Then
                             strcon = strcon & "           testresult.LABOUTLET= (select laboutlet from multihospital where mh_code='" & SqlText(cmbClinic.Value) & "') AND testresult.TSC_FRLABOUTLET       ='" & SqlText(Session("LbCode")) & "'   "
@@ -369,7 +369,7 @@ Partial Class LabResult_TestStatus
                 End If
 
                 If HidTestname.Value.Trim.Length > 0 Then
-                    strcon = strcon & "      AND bmc_slno IN (SELECT bmc_slno FROM " & "testresult" & " WHERE TSC_PDCODESUB = '" & SqlText(HidTestname.Value.Trim) & "' "
+                    strcon = strcon & "      AND bmc_slno IN (SELECT bmc_slno FROM testresult WHERE TSC_PDCODESUB = '" & SqlText(HidTestname.Value.Trim) & "' "
                     If cmbClinic.Value <> "" Then
                         If cmbClinic.Value.Trim.ToUpper = Session("HoCode").ToString.ToUpper Then
                             strcon = strcon & "       AND    testresult.LABOUTLET= (select laboutlet from multihospital where mh_code='" & SqlText(cmbClinic.Value) & "') AND testresult.TSC_FRLABOUTLET       ='" & SqlText(Session("LbCode")) & "'   "
@@ -422,7 +422,7 @@ Partial Class LabResult_TestStatus
                     strcon = strcon & "      AND in_code LIKE '%" & SqlText(HidInsurance.Value.Trim) & "' "
                 End If
                 If chkpendingResult.Checked = True Then
-                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(" & "testresult" & ") WHERE NVL (TSC_ENTERED, 'N') = 'N'  "
+                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(testresult) WHERE NVL (TSC_ENTERED, 'N') = 'N'  "
                     If cmbClinic.Value <> "" Then
                         If cmbClinic.Value.Trim.ToUpper = Session("HoCode").ToString.ToUpper Then
                             strcon = strcon & "       AND    testresult.LABOUTLET= (select laboutlet from multihospital where mh_code='" & SqlText(cmbClinic.Value) & "') AND testresult.TSC_FRLABOUTLET       ='" & SqlText(Session("LbCode")) & "'   "
@@ -434,7 +434,7 @@ Partial Class LabResult_TestStatus
                     End If
                     strcon = strcon & "     ) "
                 Else
-                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(" & "testresult" & ") WHERE "
+                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(testresult) WHERE "
                     If cmbClinic.Value <> "" Then
                         If cmbClinic.Value.Trim.ToUpper = Session("HoCode").ToString.ToUpper Then
                             strcon = strcon & "           testresult.LABOUTLET= (select laboutlet from multihospital where mh_code='" & SqlText(cmbClinic.Value) & "') AND testresult.TSC_FRLABOUTLET       ='" & SqlText(Session("LbCode")) & "'   "
@@ -448,7 +448,7 @@ Partial Class LabResult_TestStatus
                 End If
 
                 If HidTestname.Value.Trim.Length > 0 Then
-                    strcon = strcon & "      AND bmc_slno IN (SELECT bmc_slno FROM " & "testresult" & " WHERE TSC_PDCODESUB = '" & SqlText(HidTestname.Value.Trim) & "' "
+                    strcon = strcon & "      AND bmc_slno IN (SELECT bmc_slno FROM testresult WHERE TSC_PDCODESUB = '" & SqlText(HidTestname.Value.Trim) & "' "
                     If cmbClinic.Value <> "" Then
                         If cmbClinic.Value.Trim.ToUpper = Session("HoCode").ToString.ToUpper Then
                             strcon = strcon & "       AND    testresult.LABOUTLET= (select laboutlet from multihospital where mh_code='" & SqlText(cmbClinic.Value) & "') AND testresult.TSC_FRLABOUTLET       ='" & SqlText(Session("LbCode")) & "'   "
@@ -500,7 +500,7 @@ Partial Class LabResult_TestStatus
                     strcon = strcon & "      AND in_code = '" & SqlText(HidInsurance.Value.Trim) & "' "
                 End If
                 If chkpendingResult.Checked = True Then
-                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(" & "testresult" & ") WHERE NVL (TSC_ENTERED, 'N') = 'N'  "
+                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(testresult) WHERE NVL (TSC_ENTERED, 'N') = 'N'  "
                     If cmbClinic.Value <> "" Then
                         If cmbClinic.Value.Trim.ToUpper = Session("HoCode").ToString.ToUpper Then
                             strcon = strcon & "       AND    testresult.LABOUTLET= (select laboutlet from multihospital where mh_code='" & SqlText(cmbClinic.Value) & "') AND testresult.TSC_FRLABOUTLET       ='" & SqlText(Session("LbCode")) & "'   "
@@ -513,7 +513,7 @@ Partial Class LabResult_TestStatus
                     strcon = strcon & "     ) "
                 Else
 
-                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(" & "testresult" & ") WHERE "
+                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(testresult) WHERE "
                     If cmbClinic.Value <> "" Then
                         If cmbClinic.Value.Trim.ToUpper = Session("HoCode").ToString.ToUpper Then
                             strcon = strcon & "           testresult.LABOUTLET= (select laboutlet from multihospital where mh_code='" & SqlText(cmbClinic.Value) & "') AND testresult.TSC_FRLABOUTLET       ='" & SqlText(Session("LbCode")) & "'   "
@@ -527,7 +527,7 @@ Partial Class LabResult_TestStatus
                 End If
 
                 If HidTestname.Value.Trim.Length > 0 Then
-                    strcon = strcon & "      AND bmc_slno IN (SELECT bmc_slno FROM " & "testresult" & " WHERE TSC_PDCODESUB = '" & SqlText(HidTestname.Value.Trim) & "' "
+                    strcon = strcon & "      AND bmc_slno IN (SELECT bmc_slno FROM testresult WHERE TSC_PDCODESUB = '" & SqlText(HidTestname.Value.Trim) & "' "
                     If cmbClinic.Value <> "" Then
                         If cmbClinic.Value.Trim.ToUpper = Session("HoCode").ToString.ToUpper Then
                             strcon = strcon & "       AND    testresult.LABOUTLET= (select laboutlet from multihospital where mh_code='" & SqlText(cmbClinic.Value) & "') AND testresult.TSC_FRLABOUTLET       ='" & SqlText(Session("LbCode")) & "'   "
@@ -580,7 +580,7 @@ Partial Class LabResult_TestStatus
                     strcon = strcon & "      AND in_code LIKE '" & SqlText(HidInsurance.Value.Trim) & "%' "
                 End If
                 If chkpendingResult.Checked = True Then
-                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(" & "testresult" & ") WHERE NVL (TSC_ENTERED, 'N') = 'N'  "
+                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(testresult) WHERE NVL (TSC_ENTERED, 'N') = 'N'  "
                     If cmbClinic.Value <> "" Then
                         If cmbClinic.Value.Trim.ToUpper = Session("HoCode").ToString.ToUpper Then
                             strcon = strcon & "       AND    testresult.LABOUTLET= (select laboutlet from multihospital where mh_code='" & SqlText(cmbClinic.Value) & "') AND testresult.TSC_FRLABOUTLET       ='" & SqlText(Session("LbCode")) & "'   "
@@ -593,7 +593,7 @@ Partial Class LabResult_TestStatus
                     strcon = strcon & "     ) "
                 Else
 
-                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(" & "testresult" & ") WHERE "
+                    strcon = strcon & "       AND billmast.bmc_slno IN (SELECT bmc_slno FROM(testresult) WHERE "
                     If cmbClinic.Value <> "" Then
                         If cmbClinic.Value.Trim.ToUpper = Session("HoCode").ToString.ToUpper Then
                             strcon = strcon & "           testresult.LABOUTLET= (select laboutlet from multihospital where mh_code='" & SqlText(cmbClinic.Value) & "') AND testresult.TSC_FRLABOUTLET       ='" & SqlText(Session("LbCode")) & "'   "
@@ -607,7 +607,7 @@ Partial Class LabResult_TestStatus
                 End If
 
                 If HidTestname.Value.Trim.Length > 0 Then
-                    strcon = strcon & "      AND bmc_slno IN (SELECT bmc_slno FROM " & "testresult" & " WHERE TSC_PDCODESUB = '" & SqlText(HidTestname.Value.Trim) & "' "
+                    strcon = strcon & "      AND bmc_slno IN (SELECT bmc_slno FROM testresult WHERE TSC_PDCODESUB = '" & SqlText(HidTestname.Value.Trim) & "' "
                     If cmbClinic.Value <> "" Then
                         If cmbClinic.Value.Trim.ToUpper = Session("HoCode").ToString.ToUpper Then
                             strcon = strcon & "       AND    testresult.LABOUTLET= (select laboutlet from multihospital where mh_code='" & SqlText(cmbClinic.Value) & "') AND testresult.TSC_FRLABOUTLET       ='" & SqlText(Session("LbCode")) & "'   "
