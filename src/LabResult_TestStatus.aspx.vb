@@ -44,9 +44,9 @@ Partial Class LabResult_TestStatus
 
                         If IsNothing(Session("HoCode")) = True Then
                             If IsNothing(Request("HoCode")) = True Then
-                                Dim objspec As New IndentBLL
-                                Dim objCohnsettingNodto As IndentHospitalSettingsDto = objspec.GetHospitalSettings
-                                Session("HoCode") = objCohnsettingNodto.HospitalCode.Trim
+                                Dim objIndentBll As New IndentBLL
+                                Dim objHospitalSettingsDto As IndentHospitalSettingsDto = objIndentBll.GetHospitalSettings
+                                Session("HoCode") = objHospitalSettingsDto.HospitalCode.Trim
                             Else
                                 Session("HoCode") = Request("HoCode")
                             End If
