@@ -113,8 +113,7 @@ Partial Class LabResult_TestStatus
 
             Catch ex As Exception
 
-                Dim _genFnCatchError As New GenFunction
-                _genFnCatchError.RunScript(Me, "ShowError('Error','Something wrong happened ');", True)
+                _genFn.RunScript(Me, "ShowError('Error','Something wrong happened ');", True)
 
             End Try
 
